@@ -157,7 +157,7 @@ Public Class Form1
                 Dim read As Byte()
                 ' Read product
                 If myDevice.ReadProduct(read) Then
-                    text = System.Text.ASCIIEncoding.ASCII.GetString(read)
+                    text = System.Text.Encoding.Unicode.GetString(read)
                     text = text.Trim()
                     Printlog("Device:" + text)
                 End If

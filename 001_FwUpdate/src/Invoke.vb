@@ -15,4 +15,13 @@ Public Module Invoke
             End If
         Next
     End Sub
+
+    ' Runs the action on the control's UI thread, directly when already there.
+    Public Sub InvokeControl(Of T As Control)(ByVal control As T, ByVal action As Action(Of T))
+        If control.InvokeRequired Then
+            control.Invoke(action, control)
+        Else
+            action(control)
+        End If
+    End Sub
 End Module
