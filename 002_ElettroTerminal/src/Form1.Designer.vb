@@ -640,6 +640,7 @@ Partial Class Form1
         '
         Me.RichTextBoxPrintCtrl1.BackColor = System.Drawing.SystemColors.Window
         Me.RichTextBoxPrintCtrl1.BorderStyle = System.Windows.Forms.BorderStyle.None
+        Me.RichTextBoxPrintCtrl1.ContextMenuStrip = Me.ContextMenuStrip1
         Me.RichTextBoxPrintCtrl1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.RichTextBoxPrintCtrl1.Location = New System.Drawing.Point(0, 0)
         Me.RichTextBoxPrintCtrl1.Name = "RichTextBoxPrintCtrl1"

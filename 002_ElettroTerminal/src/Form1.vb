@@ -9,7 +9,6 @@ Public Class Form1
 
     Private WithEvents SerialPort As New SerialPort
     Private myString As New System.Text.StringBuilder
-    Private StartThread As Thread
     Public COM As String
     Public BAUD As String
     Public Autosave As Boolean
@@ -78,17 +77,14 @@ Public Class Form1
         RichTextBoxPrintCtrl1.Font = FontDialog1.Font
         RichTextBox1.Font = FontDialog1.Font
 
-        ' Auto-connect happens only when both arguments were given. The port opens on a separate
-        ' thread.
+        ' Auto-connect happens only when both arguments were given. The port opens on the UI
+        ' thread once Load is done.
         If COM <> "" And BAUD <> "" Then
 
             ComModem.Text = COM
             BaudModem.Text = BAUD
 
-            ' Waits for any earlier connect thread before starting a new one.
-            If StartThread IsNot Nothing AndAlso StartThread.IsAlive Then StartThread.Join()
-            StartThread = New Thread(AddressOf Connessione)
-            StartThread.Start()
+            Me.BeginInvoke(New MethodInvoker(AddressOf Connessione))
 
         Else                                        'se i parametri non vengono passati dalla linea di comando
 
@@ -104,9 +100,7 @@ Public Class Form1
 
             If ComModem.Items.Count > 0 Then
                 ' Restores the port saved on the last close, or else picks the first entry.
-                ' FindString matches by prefix, so a saved "COM1" could select "COM10" when COM1
-                ' is absent.
-                Dim ix As Integer = Me.ComModem.FindString(My.Settings.COM)
+                Dim ix As Integer = Me.ComModem.FindStringExact(My.Settings.COM)
                 If ix <> -1 Then
                     ComModem.SelectedIndex = ix
                 Else
@@ -177,9 +171,6 @@ Public Class Form1
 
         Try
             RichTextBoxPrintCtrl1.Focus()
-            ' Connessione may run on StartThread, and BackRS232 appends to controls. Turning the
-            ' check off lets both touch the controls away from the UI thread without raising an
-            ' exception.
             Control.CheckForIllegalCrossThreadCalls = False
 
             Thread.Sleep(100)
@@ -190,10 +181,7 @@ Public Class Form1
             SerialPort.BaudRate = BaudModem.Text
             SerialPort.DtrEnable = True
             SerialPort.RtsEnable = True
-            SerialPort.ReceivedBytesThreshold = 1
             SerialPort.Open()
-            ' The port drops received NUL bytes before they reach ReadByte.
-            SerialPort.DiscardNull = True
             ConnettiToolStripButton.Enabled = False
             DisconnettiToolStripButton.Enabled = True
             Me.Text = SerialPort.PortName & " " & SerialPort.BaudRate & " - " & My.Application.Info.AssemblyName
@@ -480,6 +468,10 @@ Public Class Form1
         Disconnessione()
     End Sub
 
+    Private Sub EsciToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EsciToolStripMenuItem.Click
+        Me.Close()
+    End Sub
+
     Private Sub SelezionatuttoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SelezionatuttoToolStripMenuItem.Click
         RichTextBoxPrintCtrl1.SelectAll()
 
@@ -616,6 +608,12 @@ Public Class Form1
     End Sub
 
     Private Sub BackRS232_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackRS232.DoWork
+
+        ' The log and the hex pane are written on the UI thread.
+        If Me.InvokeRequired Then
+            Me.Invoke(New DoWorkEventHandler(AddressOf BackRS232_DoWork), sender, e)
+            Exit Sub
+        End If
 
         Try
             ' Drains every byte buffered at this moment. Bytes that arrive later are read on a
