@@ -9,19 +9,34 @@ Public Class Running(Of T As Form)
     Implements IDisposable
 
     Private ReadOnly thread As Thread
-    Public ReadOnly Form As T
+    Private posts As Control
+    Private Shared ReadOnly onKeyPress As MethodInfo = GetType(Control).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance)
+    Public Form As T
 
     Public Sub New(ByVal main As Action)
-        thread = New Thread(Sub() main())
+        ' The program's message loop goes idle once its main form has loaded and shown.
+        thread = New Thread(Sub()
+                                posts = UseThisThreadForPosts()
+                                AddHandler Application.Idle, Sub()
+                                                                 If Form Is Nothing Then Form = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible)
+                                                             End Sub
+                                main()
+                            End Sub)
         thread.SetApartmentState(ApartmentState.STA)
         thread.Start()
-        Dim found As T = Nothing
-        Assert.True(Wait(Function()
-                             found = Application.OpenForms.OfType(Of T)().FirstOrDefault()
-                             Return found IsNot Nothing AndAlso found.IsHandleCreated AndAlso found.Visible
-                         End Function), "the main form did not open")
-        Form = found
+        Assert.True(Wait(Function() Form IsNot Nothing), "the main form did not open")
     End Sub
+
+    ' Mono's WindowsFormsSynchronizationContext posts (BackgroundWorker's completion, for one)
+    ' through one control made on the first UI thread of the process; each program here runs on a
+    ' UI thread of its own, so that control is made anew on it.
+    Private Shared Function UseThisThreadForPosts() As Control
+        Dim control As New Control()
+        control.CreateControl()
+        Dim invokeControl As FieldInfo = GetType(WindowsFormsSynchronizationContext).GetField("invoke_control", BindingFlags.NonPublic Or BindingFlags.Static)
+        If invokeControl IsNot Nothing Then invokeControl.SetValue(Nothing, control)
+        Return control
+    End Function
 
     ' Polls the condition for up to the given seconds.
     Public Shared Function Wait(ByVal condition As Func(Of Boolean), Optional ByVal seconds As Integer = 10) As Boolean
@@ -50,16 +65,43 @@ Public Class Running(Of T As Form)
         Return Wait(Function() [Get](condition), seconds)
     End Function
 
-    ' A typed key, as the control gets it from the keyboard.
+    ' A typed key, as the control gets it from the keyboard; True when the program handled it.
+    Public Function Key(ByVal control As Control, ByVal c As Char) As Boolean
+        Dim e As New KeyPressEventArgs(c)
+        [Do](Sub(f) onKeyPress.Invoke(control, New Object() {e}))
+        Return e.Handled
+    End Function
+
     Public Sub Type(ByVal control As Control, ByVal keys As String)
-        Dim onKeyPress As MethodInfo = GetType(Control).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance)
-        For Each key As Char In keys
-            [Do](Sub(f) onKeyPress.Invoke(control, New Object() {New KeyPressEventArgs(key)}))
+        For Each c As Char In keys
+            Key(control, c)
         Next
     End Sub
 
+    ' Another window of the program, found by its title.
+    Public Shared Function Window(ByVal title As String) As Form
+        Dim found As Form = Nothing
+        Assert.True(Wait(Function()
+                             found = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(w) w.Text = title AndAlso w.Visible)
+                             Return found IsNot Nothing
+                         End Function, 30), title & " did not open")
+        Return found
+    End Function
+
+    Public Shared Sub Click(ByVal window As Form, ByVal button As String)
+        window.Invoke(Sub() window.Controls.OfType(Of Button)().First(Function(b) b.Text = button).PerformClick())
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
-        If Not Form.IsDisposed Then Post(Sub(f) f.Close())
-        Assert.True(thread.Join(15000), "the program did not end")
+        ' Windows left open close too, dialogs first. Under Mono the main form is at times left
+        ' closed but not disposed after a print preview, and its message loop then runs on.
+        For Each window As Form In Application.OpenForms.Cast(Of Form)().Reverse().ToList()
+            If window.IsHandleCreated Then window.BeginInvoke(New MethodInvoker(AddressOf window.Close))
+        Next
+        If Not thread.Join(5000) Then posts.BeginInvoke(New MethodInvoker(Sub()
+                                                                              Form.Dispose()
+                                                                              Application.ExitThread()
+                                                                          End Sub))
+        Assert.True(thread.Join(10000), "the program did not end")
     End Sub
 End Class
