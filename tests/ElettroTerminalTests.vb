@@ -258,7 +258,8 @@ Public Class ElettroTerminalTests
             app.Post(Sub(f) f.AnteprimadistampaToolStripMenuItem.PerformClick())
             Assert.True(Running(Of ElettroTerminal.Form1).Wait(Function() app.Form.PrintPreviewDialog1.Visible))
             Assert.Equal(2, pages)
-            app.Do(Sub(f) f.PrintPreviewDialog1.Close())
+            Dim preview As Form = app.Form.PrintPreviewDialog1
+            Running(Of ElettroTerminal.Form1).Click(preview.Controls(0), "Close")
             Assert.True(Running(Of ElettroTerminal.Form1).Wait(Function() Not app.Form.PrintPreviewDialog1.Visible))
         End Using
     End Sub

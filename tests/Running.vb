@@ -9,14 +9,13 @@ Public Class Running(Of T As Form)
     Implements IDisposable
 
     Private ReadOnly thread As Thread
-    Private posts As Control
     Private Shared ReadOnly onKeyPress As MethodInfo = GetType(Control).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance)
     Public Form As T
 
     Public Sub New(ByVal main As Action)
         ' The program's message loop goes idle once its main form has loaded and shown.
         thread = New Thread(Sub()
-                                posts = UseThisThreadForPosts()
+                                UseThisThreadForPosts()
                                 AddHandler Application.Idle, Sub()
                                                                  If Form Is Nothing Then Form = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible)
                                                              End Sub
@@ -30,13 +29,13 @@ Public Class Running(Of T As Form)
     ' Mono's WindowsFormsSynchronizationContext posts (BackgroundWorker's completion, for one)
     ' through one control made on the first UI thread of the process; each program here runs on a
     ' UI thread of its own, so that control is made anew on it.
-    Private Shared Function UseThisThreadForPosts() As Control
+    Private Shared Sub UseThisThreadForPosts()
+        Dim invokeControl As FieldInfo = GetType(WindowsFormsSynchronizationContext).GetField("invoke_control", BindingFlags.NonPublic Or BindingFlags.Static)
+        If invokeControl Is Nothing Then Return
         Dim control As New Control()
         control.CreateControl()
-        Dim invokeControl As FieldInfo = GetType(WindowsFormsSynchronizationContext).GetField("invoke_control", BindingFlags.NonPublic Or BindingFlags.Static)
-        If invokeControl IsNot Nothing Then invokeControl.SetValue(Nothing, control)
-        Return control
-    End Function
+        invokeControl.SetValue(Nothing, control)
+    End Sub
 
     ' Polls the condition for up to the given seconds.
     Public Shared Function Wait(ByVal condition As Func(Of Boolean), Optional ByVal seconds As Integer = 10) As Boolean
@@ -88,20 +87,18 @@ Public Class Running(Of T As Form)
         Return found
     End Function
 
-    Public Shared Sub Click(ByVal window As Form, ByVal button As String)
+    Public Shared Sub Click(ByVal window As Control, ByVal button As String)
         window.Invoke(Sub() window.Controls.OfType(Of Button)().First(Function(b) b.Text = button).PerformClick())
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        ' Windows left open close too, dialogs first. Under Mono the main form is at times left
-        ' closed but not disposed after a print preview, and its message loop then runs on.
+        ' Windows left open close too, dialogs first.
         For Each window As Form In Application.OpenForms.Cast(Of Form)().Reverse().ToList()
             If window.IsHandleCreated Then window.BeginInvoke(New MethodInvoker(AddressOf window.Close))
         Next
-        If Not thread.Join(5000) Then posts.BeginInvoke(New MethodInvoker(Sub()
-                                                                              Form.Dispose()
-                                                                              Application.ExitThread()
-                                                                          End Sub))
+        ' Under Mono the message loop at times runs on after the main form has closed (seen after
+        ' a print preview); that thread is then ended, as no other program can start beside it.
+        If Not thread.Join(10000) Then thread.Abort()
         Assert.True(thread.Join(10000), "the program did not end")
     End Sub
 End Class
