@@ -12,7 +12,7 @@ Public Class ElettroTerminalTests
 
     Private Function Connected() As Running(Of ElettroTerminal.Form1)
         Dim app = Start("/COM:" & port, "/BAUD:9600")
-        Assert.True(WaitForLog(app, "is open."), Log(app))
+        app.Check(WaitForLog(app, "is open."), Log(app))
         Return app
     End Function
 

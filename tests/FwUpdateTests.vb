@@ -38,7 +38,7 @@ Public Class FwUpdateTests
     Private Function StartWithBootloader() As Running(Of FwUpdate.Form1)
         File.WriteAllText(devices, Bootloader & vbLf)
         Dim app = Start()
-        Assert.True(app.WaitFor(Function(f) f.Button1.Enabled AndAlso f.TextBox1.Text.Contains("Version:"), 20), Log(app))
+        app.Check(app.WaitFor(Function(f) f.Button1.Enabled AndAlso f.TextBox1.Text.Contains("Version:"), 20), Log(app))
         Return app
     End Function
 

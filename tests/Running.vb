@@ -23,7 +23,14 @@ Public Class Running(Of T As Form)
                             End Sub)
         thread.SetApartmentState(ApartmentState.STA)
         thread.Start()
-        Assert.True(Wait(Function() Form IsNot Nothing), "the main form did not open")
+        Check(Wait(Function() Form IsNot Nothing), "the main form did not open")
+    End Sub
+
+    ' An assertion made before the test holds the program in a Using: on a failure the program
+    ' ends first, so that it is not left running beside the next one.
+    Public Sub Check(ByVal ok As Boolean, ByVal message As String)
+        If Not ok Then Dispose()
+        Assert.True(ok, message)
     End Sub
 
     ' Mono's WindowsFormsSynchronizationContext posts (BackgroundWorker's completion, for one)
