@@ -142,10 +142,11 @@ Public Class ElettroTerminalTests
     <Fact>
     Public Sub ReceivingHandlesControlCodes()
         Using app = Connected()
-            Board("old" & ChrW(12) & "a" & ChrW(0) & ChrW(7) & ChrW(8) & "xbc" & ChrW(10) & "d!")
+            Board("old" & ChrW(12) & "a" & ChrW(0) & ChrW(7) & ChrW(8) & "xbc" & ChrW(10) & "d" & vbCr & "one" & vbCr & "two" & vbCr & "!")
             Assert.True(WaitForLog(app, "!"), Log(app))
-            ' Form feed cleared the log; NUL, BEL, BS and LF, and the byte after the backspace, are not shown.
-            Assert.Equal(ChrW(12) & "abcd!", Log(app))
+            ' Form feed cleared the log; NUL, BEL, BS and LF, and the byte after the backspace, are
+            ' not shown; a CR starts a new line.
+            Assert.Equal(New String() {ChrW(12) & "abcd", "one", "two", "!"}, app.Get(Function(f) f.RichTextBoxPrintCtrl1.Lines))
         End Using
     End Sub
 
@@ -165,6 +166,9 @@ Public Class ElettroTerminalTests
         Using app = Connected()
             app.Do(Sub(f) f.RipetitoreToolStripMenuItem.PerformClick())
             Assert.True(app.Get(Function(f) f.ToolStrip3.Visible))
+            ' The bar lies inside the window, and the text box has room to be typed into.
+            Assert.True(app.Get(Function(f) f.ToolStrip3.Parent.Bottom <= f.ToolStripContainer1.ClientSize.Height))
+            Assert.True(app.Get(Function(f) f.ToolStripTextBox1.Width >= 100))
             Dim box As Control = app.Form.ToolStripTextBox2.Control
             Assert.True(app.Key(box, "a"c))
             Assert.False(app.Key(box, "5"c) OrElse app.Key(box, ","c) OrElse app.Key(box, ChrW(8)))
@@ -180,6 +184,7 @@ Public Class ElettroTerminalTests
             app.Do(Sub(f) f.ToolStripTextBox2.Text = "1")
             app.Do(Sub(f) f.ToolStripButton1.PerformClick())
             Assert.Equal("Stop", app.Get(Function(f) f.ToolStripButton1.Text))
+            Assert.Equal(ToolStripItemPlacement.Main, app.Get(Function(f) f.ToolStripButton1.Placement))
             Assert.True(app.WaitFor(Function(f) f.RichTextBoxPrintCtrl1.Text.Split(New String() {"ping"}, StringSplitOptions.None).Length > 3), Log(app))
             app.Do(Sub(f) f.ToolStripButton1.PerformClick())
             Assert.Equal("Start", app.Get(Function(f) f.ToolStripButton1.Text))
@@ -235,8 +240,8 @@ Public Class ElettroTerminalTests
             dialog.Invoke(Sub() dialog.Controls.OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.Items.Count = 0).Text = auto)
             Running(Of ElettroTerminal.Form1).Click(dialog, "Save")
             Assert.True(app.WaitFor(Function(f) f.Autosave AndAlso File.Exists(auto)))
-            app.Do(Sub(f) f.DisconnettiToolStripButton.PerformClick())
-            Assert.Contains("Port closed.", File.ReadAllText(auto, System.Text.Encoding.Unicode))
+            Board("auto line" & vbCrLf)
+            Assert.True(app.WaitFor(Function(f) File.ReadAllText(auto, System.Text.Encoding.Unicode).Contains("auto line")))
         End Using
     End Sub
 

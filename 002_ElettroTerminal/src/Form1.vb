@@ -46,6 +46,9 @@ Public Class Form1
             End If
         Next
         InitializeComponent()
+        ' The repeater's boxes keep the designer's widths, which Mono would size from their text.
+        ToolStripTextBox1.TextBox.MinimumSize = New Size(100, 0)
+        ToolStripTextBox2.TextBox.MinimumSize = New Size(60, 0)
 
 
     End Sub
@@ -547,6 +550,8 @@ Public Class Form1
             RipetitoreToolStripMenuItem.Checked = True
             ToolStrip3.Visible = True
         End If
+        ' The bottom panel shows or hides the bar only once the container lays out again.
+        ToolStripContainer1.PerformLayout()
 
     End Sub
 
@@ -632,10 +637,10 @@ Public Class Form1
                 End If
                 ' NUL, BEL, BS and LF are never shown. A byte that directly follows a backspace,
                 ' whether received or typed, is also not shown, because mykeys still holds the
-                ' previous code.
+                ' previous code. A CR is shown as CR LF, so that it starts a new line under Mono too.
                 If (c <> 0 AndAlso c <> 7 AndAlso c <> 8 AndAlso mykeys <> 8 AndAlso c <> 10) Then
                     'tutto il resto scritto sullo schermo
-                    RichTextBoxPrintCtrl1.AppendText(Chr(c))
+                    RichTextBoxPrintCtrl1.AppendText(If(c = 13, vbCrLf, Chr(c)))
                 End If
                 ' Stores this byte's code so the backspace check above can use it on the next
                 ' byte.
