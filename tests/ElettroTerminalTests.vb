@@ -142,11 +142,15 @@ Public Class ElettroTerminalTests
     <Fact>
     Public Sub ReceivingHandlesControlCodes()
         Using app = Connected()
+            ' Every change to the log is made on the UI thread, never on the read worker's.
+            Dim offThread As Boolean
+            app.Do(Sub(f) AddHandler f.RichTextBoxPrintCtrl1.TextChanged, Sub() offThread = offThread OrElse f.InvokeRequired)
             Board("old" & ChrW(12) & "a" & ChrW(0) & ChrW(7) & ChrW(8) & "xbc" & ChrW(10) & "d" & vbCr & "one" & vbCr & "two" & vbCr & "!")
             Assert.True(WaitForLog(app, "!"), Log(app))
             ' Form feed cleared the log; NUL, BEL, BS and LF, and the byte after the backspace, are
             ' not shown; a CR starts a new line.
             Assert.Equal(New String() {ChrW(12) & "abcd", "one", "two", "!"}, app.Get(Function(f) f.RichTextBoxPrintCtrl1.Lines))
+            Assert.False(offThread)
         End Using
     End Sub
 

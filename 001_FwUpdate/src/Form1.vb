@@ -82,6 +82,7 @@ Public Class Form1
     Private Sub FlashFile(filename As String)
 
         'call mphidflash.exe
+        Me.mphidflashProcess?.Dispose()
         Me.mphidflashProcess = New Process()
         With Me.mphidflashProcess
             .StartInfo.FileName = mphidflash_path
@@ -89,13 +90,16 @@ Public Class Form1
             .StartInfo.Arguments = ("-w """ _
                         + (Replace(filename, """", "") + """ -s -r"))
             .StartInfo.UseShellExecute = False
-            ' Needed for OutputDataReceived; line reading can only begin after Start.
+            ' Needed for OutputDataReceived and ErrorDataReceived; line reading can only begin
+            ' after Start.
             .StartInfo.RedirectStandardOutput = True
+            .StartInfo.RedirectStandardError = True
             .StartInfo.CreateNoWindow = True
             ' Required for the Exited event to fire.
             .EnableRaisingEvents = True
             .Start()
             .BeginOutputReadLine()
+            .BeginErrorReadLine()
         End With
 
     End Sub
@@ -158,7 +162,7 @@ Public Class Form1
                 ' Read product
                 If myDevice.ReadProduct(read) Then
                     text = System.Text.Encoding.Unicode.GetString(read)
-                    text = text.Trim()
+                    text = text.Replace(ChrW(0), "").Trim()
                     Printlog("Device:" + text)
                 End If
 
@@ -218,7 +222,8 @@ Public Class Form1
     'Error on flash
     Private Sub mphidflashProcess_ErrorDataReceived(ByVal sender As Object, ByVal e As System.Diagnostics.DataReceivedEventArgs) Handles mphidflashProcess.ErrorDataReceived
 
-        Printlog("error!!")
+        ' e.Data is Nothing when the error stream closes, which is no error.
+        If e.Data IsNot Nothing Then Printlog("error!!")
 
     End Sub
 
@@ -269,6 +274,7 @@ Public Class Form1
     Private Async Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         flashemu = False
         Button1.Enabled = False
+        Button2.Enabled = False
         Await Task.Run(AddressOf Me.FlashRoutine)
     End Sub
 

@@ -532,7 +532,7 @@ Partial Class Form1
         '
         'SaveFileDialog1
         '
-        Me.SaveFileDialog1.DefaultExt = "Rich Text Format (RTF)|*.rtf;Documento di testo|*.txt"
+        Me.SaveFileDialog1.DefaultExt = "rtf"
         Me.SaveFileDialog1.Filter = "Rich Text Format (RTF)|*.rtf|Documento di testo|*.txt"
         '
         'PrintPreviewDialog1
