@@ -87,8 +87,7 @@ Public Class Form1
         With Me.mphidflashProcess
             .StartInfo.FileName = mphidflash_path
             ' Quotes are stripped so the filename stays one quoted argument.
-            .StartInfo.Arguments = ("-w """ _
-                        + (Replace(filename, """", "") + """ -s -r"))
+            .StartInfo.Arguments = "-w """ + Replace(filename, """", "") + """ -s -r"
             .StartInfo.UseShellExecute = False
             ' Needed for OutputDataReceived and ErrorDataReceived; line reading can only begin
             ' after Start.
@@ -172,10 +171,10 @@ Public Class Form1
         End Select
 
         Printlog("")
-        Printlog(("Manufacturer:").PadRight(18, "."c) + ManufacturerID)
-        Printlog(("ProductID:").PadRight(18, "."c) + ProductID)
+        Printlog("Manufacturer:".PadRight(18, "."c) + ManufacturerID)
+        Printlog("ProductID:".PadRight(18, "."c) + ProductID)
         ' Printed in hex without padding, e.g. a version of 258 shows as 102.
-        Printlog(("Version:").PadRight(18, "."c) + Hex(myDevice.Attributes.Version))
+        Printlog("Version:".PadRight(18, "."c) + Hex(myDevice.Attributes.Version))
         Printlog("")
 
 
