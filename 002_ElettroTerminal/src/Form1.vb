@@ -568,7 +568,7 @@ Public Class Form1
 
         ' Both a positive interval and text are required. While running, both boxes are disabled,
         ' so the same check still passes when stopping.
-        If ((myseconds > 0) And (ToolStripTextBox1.TextLength > 0)) Then
+        If myseconds > 0 And ToolStripTextBox1.TextLength > 0 Then
 
             If ToolStripButton1.Checked = True Then
                 ToolStripButton1.Checked = False
@@ -583,7 +583,7 @@ Public Class Form1
                 ToolStripTextBox1.Enabled = False
                 ToolStripTextBox2.Enabled = False
                 ' Seconds are converted to milliseconds: 2,5 gives 2500.
-                TimerRIP.Interval = CInt((myseconds * 1000))
+                TimerRIP.Interval = CInt(myseconds * 1000)
                 TimerRIP.Start()
 
             End If
@@ -652,7 +652,7 @@ Public Class Form1
                     ' "0A". Each entry reads like "41.A   ".
                     myhex = Hex(c)
                     If myhex.Length = 1 Then
-                        myhex = myhex.Insert(0, CStr(0))
+                        myhex = myhex.Insert(0, "0")
                     End If
                     RichTextBox1.SelectionColor = Color.MediumBlue
                     RichTextBox1.AppendText(myhex)
@@ -689,13 +689,11 @@ Public Class Form1
     End Sub
 
     Private Sub TimerMAIUS_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerMAIUS.Tick
-        Dim unlocked As Boolean
-        unlocked = True
         Select Case My.Computer.Keyboard.CapsLock
             ' With CapsLock on, the label looks pressed. With it off, the label looks raised.
-            Case Not unlocked 'CapsLock si è disattivato
+            Case False 'CapsLock si è disattivato
                 StatusMaiusc.BorderStyle = Border3DStyle.Raised
-            Case unlocked 'CapsLock si è attivato
+            Case True 'CapsLock si è attivato
                 StatusMaiusc.BorderStyle = Border3DStyle.Sunken
         End Select
     End Sub
